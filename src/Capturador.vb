@@ -10,7 +10,7 @@ Public Class Capturador
     Dim Examen As clsIntegra.Examen
     Dim Proceso As Boolean = False
 
-    Private Sub Capturador_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub Capturador_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         End
     End Sub
 
@@ -236,7 +236,10 @@ Public Class Capturador
         ' until then. Disposing it first lets the destination path be the same file as the source.
         imgOriginal.Dispose()
         'Guardamos la imagen
-        img.Save(imagenDestino, System.Drawing.Imaging.ImageFormat.Jpeg)
+        ' Through a managed stream, so the path is taken as the program's other file calls take it.
+        Using destino As New FileStream(imagenDestino, FileMode.Create)
+            img.Save(destino, System.Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
         img.Dispose()
     End Sub
 

@@ -21,9 +21,7 @@ Public Class Login
             MsgBox("El Usuario/Contraseña ingresados no son válidos.", MsgBoxStyle.Information, "Seguridad")
             Exit Sub
         End If
-        Me.Hide()
-        Dim kapturador As New Capturador
-        kapturador.Show()
+        Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub bo_cancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bo_cancelar.Click
