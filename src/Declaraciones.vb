@@ -21,13 +21,14 @@ Module Declaraciones
         sql = ""
         db = New OleDb.OleDbConnection(dat)
         objConsultorio = New Consultorio
+        ' Downloaded before the delete, so a server that fails leaves the local list as it was.
+        lista = objConsultorio.getConsultorio.ToArray
         db.Open()
 
         sql = "DELETE FROM sistemaconsultorio "
         cmd = New OleDb.OleDbCommand(sql, db)
         cmd.ExecuteNonQuery()
 
-        lista = objConsultorio.getConsultorio.ToArray
         For i As Integer = 0 To UBound(lista)
             sql = ""
             sql += "INSERT INTO sistemaconsultorio "
@@ -66,15 +67,15 @@ Module Declaraciones
         sql = ""
 
         db = New OleDb.OleDbConnection(dat)
+        objPersona = New Persona
+        ' Downloaded before the delete, so a server that fails leaves the local list as it was.
+        lista = objPersona.getUsuario.ToArray
         db.Open()
 
         sql = "DELETE FROM sistemausuario "
         cmd = New OleDb.OleDbCommand(sql, db)
         cmd.ExecuteNonQuery()
 
-        objPersona = New Persona
-
-        lista = objPersona.getUsuario.ToArray
         For i As Integer = 0 To UBound(lista)
             sql = ""
             sql += "INSERT INTO sistemausuario "
