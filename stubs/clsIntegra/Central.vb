@@ -30,11 +30,7 @@ Public Class Consultorio
     Public Property consultorio As String
 
     Public Function getConsultorio() As List(Of Consultorio)
-        Dim lista As New List(Of Consultorio)
-        For Each campos In Central.Filas("consultorios.txt")
-            lista.Add(New Consultorio With {.Id = campos(0), .Region = campos(1), .Comuna = campos(2), .consultorio = campos(3)})
-        Next
-        Return lista
+        Return Central.Filas("consultorios.txt").Select(Function(campos) New Consultorio With {.Id = campos(0), .Region = campos(1), .Comuna = campos(2), .consultorio = campos(3)}).ToList()
     End Function
 End Class
 
@@ -46,10 +42,6 @@ Public Class Persona
     Public Property Password As String
 
     Public Function getUsuario() As List(Of Persona)
-        Dim lista As New List(Of Persona)
-        For Each campos In Central.Filas("usuarios.txt")
-            lista.Add(New Persona With {.Id = campos(0), .Nombre = campos(1), .Usuarios = campos(2), .Password = campos(3)})
-        Next
-        Return lista
+        Return Central.Filas("usuarios.txt").Select(Function(campos) New Persona With {.Id = campos(0), .Nombre = campos(1), .Usuarios = campos(2), .Password = campos(3)}).ToList()
     End Function
 End Class
