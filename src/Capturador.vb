@@ -56,10 +56,9 @@ Public Class Capturador
                 '  -- guardar datos --
                 If System.IO.File.Exists(carpeta.FullName & "\retidiag.ini") = True Then
                     ' The record file is deleted before the images are listed, so retidiag.ini is
-                    ' not among the files passed to resizeImage. The Bitmap constructor throws on
-                    ' a file that is not an image. The delete also matters because guardaDatos
-                    ' appends: if the old file stayed, cargaDatos would keep reading its first 13
-                    ' lines on the next drop.
+                    ' not among the files passed to resizeImage. The delete also matters because
+                    ' guardaDatos appends: if the old file stayed, cargaDatos would keep reading its
+                    ' first 13 lines on the next drop.
                     System.IO.File.Delete(carpeta.FullName & "\retidiag.ini")
                 End If
                 '  -- copiar imagen --
@@ -73,16 +72,20 @@ Public Class Capturador
                 Dim numero As Integer
                 Dim imagen As String
                 Dim origen As String
-                ' GetFiles returns every file left in the folder. Each one is numbered from 1 in
-                ' the order returned.
+                ' GetFiles returns every file left in the folder. Each image is numbered from 1 in
+                ' the order returned; a file that is not an image, such as Thumbs.db, is skipped.
                 archivosImágen = carpeta.GetFiles()
                 numero = 0
                 For Each archivo In archivosImágen
                     origen = archivo.FullName
                     imagen = System.AppDomain.CurrentDomain.BaseDirectory & "Tmp\" & archivo.Name
-                    numero = numero + 1
                     lb_estatus.Text = "Comprimiendo imagenes"
-                    resizeImage(origen, imagen, 100)
+                    Try
+                        resizeImage(origen, imagen, 100)
+                    Catch ex As ArgumentException
+                        Continue For
+                    End Try
+                    numero = numero + 1
                     lb_estatus.Text = "Grabando paciente"
                     ' The target database is chosen by Declaraciones.pacienteid, not by the
                     ' dropped folder's name.

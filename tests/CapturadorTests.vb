@@ -42,6 +42,7 @@ Public Class CapturadorTests
     Public Sub DroppingAFolderSavesTheRecordItsImagesAndTheIni()
         Imagen("b.png", 30)
         Imagen("a.png", 20)
+        File.WriteAllText(Path.Combine(carpeta, "Thumbs.db"), "no es una imagen")
         File.WriteAllLines(Path.Combine(carpeta, "retidiag.ini"),
             {"12345678-9", "Juan", "Soto", "Rojas", "61", "555-1234", "12", "True", "7.5", "Catarata", "3", "juan@correo.cl", "Control"})
         Dim leidos As String() = Nothing
