@@ -41,6 +41,8 @@ Public Class LoginTests
         Assert.AreEqual({"7|Los Lagos|Osorno|CESFAM Rahue", "8|Biobio|Concepcion|CESFAM Lorenzo Arenas"}, Filas("sistemaconsultorio"))
         Assert.AreEqual({"20|Rosa Diaz|33333333-3|clave3"}, Filas("sistemausuario"))
         Assert.AreEqual({"Biobio", "Los Lagos"}, Textos(login.cb_region))
+        Assert.AreEqual({"Concepcion"}, Textos(login.cb_comuna))
+        Assert.AreEqual({"CESFAM Lorenzo Arenas"}, Textos(login.cb_consultorio))
     End Sub
 
     <Test>
