@@ -282,6 +282,7 @@ Public Class Capturador
         lbl_conteo.Text = ""
         ' -- obtener datos de c/u de los archivos en consultorio --
         Dim archivoMdb As FileInfo
+        Dim enviados As New List(Of FileInfo)
         For Each archivoMdb In archivosMdb
 
             '  --   crea la conexion   --
@@ -355,8 +356,8 @@ Public Class Capturador
                 imagenxexamen = New ImgExamen
                 ' The image id is the new GUID, then the current time text with dashes, spaces and
                 ' colons removed, then the tick count. The time part follows the current culture's
-                ' date format.
-                frente = id_imagen.ToString() & DateTime.Now.ToString.Replace("-", "").Replace(" ", "").Replace(":", "").Trim() & DateTime.Now.Ticks.ToString()
+                ' date format, its slashes removed too, since the id names a file below.
+                frente = id_imagen.ToString() & DateTime.Now.ToString.Replace("-", "").Replace(" ", "").Replace(":", "").Replace("/", "").Trim() & DateTime.Now.Ticks.ToString()
                 imagenxexamen.IdImagen = frente
                 imagenxexamen.Imagen = fila_imagen("arc_iarchivo")
 
@@ -370,6 +371,8 @@ Public Class Capturador
                 ' loop.
                 Dim direccion As String = Key & frente & ".jpg"
                 bmpt.Save(direccion, System.Drawing.Imaging.ImageFormat.Jpeg)
+                bmpt.Dispose()
+                ms.Dispose()
 
                 frente = Nothing
                 imagenxexamen = Nothing
@@ -400,21 +403,23 @@ Public Class Capturador
                 Examen.ObservacionTecnologo = Convert.ToString(fila("fic_sobservacionestecnologo"))
             Next
 
-            ' Proceso is overwritten for every database, so only the last file's result decides
-            ' the final message.
-            Proceso = objDiagnostico.Sincron(Examen, imagenes)
+            ' Only a database that the central took is deleted below.
+            If objDiagnostico.Sincron(Examen, imagenes) Then
+                enviados.Add(archivoMdb)
+            End If
 
             cn.Close()
             imagenes = Nothing
             Examen = Nothing
             objDiagnostico = Nothing
         Next
+        ' The success message needs every database sent.
+        Proceso = enviados.Count = archivosMdb.Length
 
         '  Borrar los archivos partitivos
         If archivosMdb.Length > 0 Then
-            ' Every listed database is deleted after the loop, independent of the value in
-            ' Proceso.
-            For Each archivoMdb In archivosMdb
+            ' A database that was not sent stays, to be sent again.
+            For Each archivoMdb In enviados
                 File.Delete(archivoMdb.FullName)
             Next
         End If
