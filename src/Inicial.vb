@@ -9,9 +9,11 @@ Module Inicial
             End
         End If
         kapturador = New Capturador
+        ' Set before the modal call, which holds this line until the Capturador closes and ends
+        ' the program.
+        WinAPI.SiempreEncima(kapturador.Handle.ToInt32)
         kapturador.ShowDialog()                                 ' Abre pantalla manejo de menus.
         kapturador.Show()
-        WinAPI.SiempreEncima(kapturador.Handle.ToInt32)
         While 1 = 1                                             ' Para que quede en memoria y el shutdown no la cierre.
             Application.DoEvents()
         End While
