@@ -213,12 +213,15 @@ Public Class Capturador
         cm = New OleDbCommand(str_insert, cn)        'instanciamos cm 
         cm.Parameters.Add("@arc_nnumero", OleDbType.Integer, 100).Value = numero
         cm.Parameters.Add("@arc_iarchivo", OleDbType.Binary, system.convert.toint32(str.Length)).Value = archivo_bin
-        cn.Open()                                    'abre conex
-        cm.ExecuteNonQuery()                         ' ejecutar el comando
-        cn.Close()
-        '  -------------------------
-        rdr.Close()
-        str.Close()
+        Try
+            cn.Open()                                    'abre conex
+            cm.ExecuteNonQuery()                         ' ejecutar el comando
+        Finally
+            cn.Close()
+            '  -------------------------
+            rdr.Close()
+            str.Close()
+        End Try
     End Sub
 
     Public Sub resizeImage(ByVal imagenOrigen As String, ByVal imagenDestino As String, ByVal porcentaje As Double)

@@ -207,8 +207,11 @@ Module Declaraciones
         cmd.Parameters.AddWithValue("@usu_Rut", usuario & "")
         cmd.Parameters.AddWithValue("@usu_scontrasena", contraseña & "")
         da = New OleDb.OleDbDataAdapter(cmd)
-        da.Fill(ds, tablaname)
-        db.Close()
+        Try
+            da.Fill(ds, tablaname)
+        Finally
+            db.Close()
+        End Try
 
 
         If ds.Tables(tablaname).Rows.Count > 0 Then

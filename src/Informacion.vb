@@ -197,8 +197,11 @@ Public Class Informacion
         objCmd.Parameters.AddWithValue("?", tecnologoid.Trim)
         objCmd.Parameters.AddWithValue("?", in_observaciones.Text.Trim)
         Conn.Open()
-        objCmd.ExecuteNonQuery()
-        Conn.Close()
+        Try
+            objCmd.ExecuteNonQuery()
+        Finally
+            Conn.Close()
+        End Try
 
     End Sub
 
