@@ -51,15 +51,8 @@ Public Class Login
             Application.DoEvents()
             descargaUsuarios()
             Application.DoEvents()
-            bloqueaComboBox = False
-            cargaRegiones(cb_region)
-            ' The lists below are reloaded too, as on Load, so none keeps entries of the old ones.
-            If cb_region.Items.Count > 0 Then
-                cargaComunas(cb_region, cb_comuna)
-                If cb_comuna.Items.Count > 0 Then
-                    cargaConsultorios(cb_region, cb_comuna, cb_consultorio)
-                End If
-            End If
+            ' All three lists are reloaded, as on Load, so none keeps entries of the old ones.
+            Login_Load(sender, e)
         Catch ex As Exception
             MessageBox.Show("El Servidor no esta disponible")
         Finally
