@@ -88,27 +88,27 @@ Public Class Informacion
     End Sub
 
     Private Sub in_rut_KeyPress(sender As Object, e As KeyPressEventArgs) Handles in_rut.KeyPress
-        ' ChrW(8) is Backspace. K and the dash are allowed for the check digit of the Rut.
-        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = ChrW(8) And Not e.KeyChar = "k"c And Not e.KeyChar = "K"c And Not e.KeyChar = "-" Then
+        ' K and the dash are allowed for the check digit of the Rut.
+        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = ControlChars.Back And Not e.KeyChar = "k"c And Not e.KeyChar = "K"c And Not e.KeyChar = "-" Then
             e.Handled = True
         End If
     End Sub
 
     Private Sub in_edad_KeyPress(sender As Object, e As KeyPressEventArgs) Handles in_edad.KeyPress
-        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = ChrW(8) Then
+        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
 
     Private Sub in_añosdiabetes_KeyPress(sender As Object, e As KeyPressEventArgs) Handles in_añosdiabetes.KeyPress
-        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = ChrW(8) Then
+        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
 
     Private Sub in_hba1c_KeyPress(sender As Object, e As KeyPressEventArgs) Handles in_hba1c.KeyPress
         ' The dot is allowed so HbA1c can have a decimal, as in 6.5.
-        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = ChrW(8) And Not e.KeyChar = "."c Then
+        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = ControlChars.Back And Not e.KeyChar = "."c Then
             e.Handled = True
         End If
     End Sub

@@ -125,11 +125,11 @@ Public Class CapturadorTests
     <Test>
     Public Sub TheFichaKeysTakeOnlyTheirCharacters()
         Using ficha As New Informacion
-            Assert.AreEqual({True, True, True, True, True, False, False}, ("7kK-" & ChrW(8) & "a.").Select(Function(c) Acepta(ficha.in_rut, c)))
+            Assert.AreEqual({True, True, True, True, True, False, False}, ("7kK-" & ControlChars.Back & "a.").Select(Function(c) Acepta(ficha.in_rut, c)))
             For Each caja In {ficha.in_edad, ficha.in_añosdiabetes}
-                Assert.AreEqual({True, True, False, False}, ("4" & ChrW(8) & ".k").Select(Function(c) Acepta(caja, c)))
+                Assert.AreEqual({True, True, False, False}, ("4" & ControlChars.Back & ".k").Select(Function(c) Acepta(caja, c)))
             Next
-            Assert.AreEqual({True, True, True, False, False}, ("5." & ChrW(8) & ",a").Select(Function(c) Acepta(ficha.in_hba1c, c)))
+            Assert.AreEqual({True, True, True, False, False}, ("5." & ControlChars.Back & ",a").Select(Function(c) Acepta(ficha.in_hba1c, c)))
         End Using
     End Sub
 
