@@ -203,7 +203,7 @@ Public Class Capturador
         ' Byte(n - 1) allocates exactly n bytes. For an empty file this is Byte(-1), an empty
         ' array.
         archivo_bin = New Byte(str.Length - 1) {}
-        str.Read(archivo_bin, 0, system.convert.toint32(str.Length))
+        str.Read(archivo_bin, 0, System.Convert.ToInt32(str.Length))
         '  --realizar grabacion---
         Dim cm As OleDbCommand
         Dim cn As OleDbConnection
@@ -212,7 +212,7 @@ Public Class Capturador
         str_insert = "INSERT INTO diagnosticofichaarchivo (arc_nnumero, arc_iarchivo) VALUES (?,?) "
         cm = New OleDbCommand(str_insert, cn)        'instanciamos cm 
         cm.Parameters.Add("@arc_nnumero", OleDbType.Integer, 100).Value = numero
-        cm.Parameters.Add("@arc_iarchivo", OleDbType.Binary, system.convert.toint32(str.Length)).Value = archivo_bin
+        cm.Parameters.Add("@arc_iarchivo", OleDbType.Binary, System.Convert.ToInt32(str.Length)).Value = archivo_bin
         Try
             cn.Open()                                    'abre conex
             cm.ExecuteNonQuery()                         ' ejecutar el comando
@@ -402,7 +402,7 @@ Public Class Capturador
                 Examen.Fondo = Convert.ToString(fila("fic_sfondo"))
                 Examen.Correo = Convert.ToString(fila("fic_scorreo"))
                 Examen.Tecnologo = Convert.ToString(fila("fic_utecnologoid"))
-                Examen.FechaTecnologo = Convert.ToDateTime(DateTime.Now)
+                Examen.FechaTecnologo = DateTime.Now
                 Examen.ObservacionTecnologo = Convert.ToString(fila("fic_sobservacionestecnologo"))
             Next
 

@@ -216,7 +216,7 @@ Module Declaraciones
 
         If ds.Tables(tablaname).Rows.Count > 0 Then
             consultorioid = cb_consultorio.SelectedValue.ToString.Trim
-            consultorionombre = cb_consultorio.Text.ToString.Trim
+            consultorionombre = cb_consultorio.Text.Trim
             tecnologoid = ds.Tables(tablaname).Rows(0).Item(0).ToString.Trim
             tecnologonombre = ds.Tables(tablaname).Rows(0).Item(1).ToString.Trim
             retorno = True
