@@ -100,7 +100,6 @@ Public Class Capturador
                 Next
                 lb_estatus.Text = "Esperando"
                 archivo = Nothing
-                archivo = Nothing
                 MsgBox("Datos capturados correctamente.", MsgBoxStyle.Information, "Ficha Paciente")
             End If
         End If
@@ -196,10 +195,8 @@ Public Class Capturador
     Private Sub grabarImagenes(ByVal numero As Integer, ByVal imagen As String)
         '  --recupera imagen---
         Dim str As FileStream
-        Dim rdr As StreamReader
         Dim archivo_bin As Byte()
         str = New FileStream(imagen, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
-        rdr = New StreamReader(str)
         ' Byte(n - 1) allocates exactly n bytes. For an empty file this is Byte(-1), an empty
         ' array.
         archivo_bin = New Byte(str.Length - 1) {}
@@ -219,7 +216,6 @@ Public Class Capturador
         Finally
             cn.Close()
             '  -------------------------
-            rdr.Close()
             str.Close()
         End Try
     End Sub
@@ -265,8 +261,6 @@ Public Class Capturador
         carpeta = New DirectoryInfo(System.AppDomain.CurrentDomain.BaseDirectory & "Process\")
         Dim archivosMdb() As FileInfo
         archivosMdb = carpeta.GetFiles("*.mdb")
-        Dim contadorPacientes As Integer
-        contadorPacientes = 0
         '  -- verifica se existan archivos --
         If carpeta.GetFiles("*.mdb").Length() = 0 Then
             MsgBox("No existen datos para enviar.", MsgBoxStyle.Critical, "Sincronización")
@@ -279,7 +273,6 @@ Public Class Capturador
         pb_progreso.Step = 1
         pb_progreso.Value = 1
         pb_progreso.Visible = True
-        Dim TotalExamenes As Integer = carpeta.GetFiles("*.mdb").Length
         '  -- Contador de procesos --
         Dim x As Integer = 0
         lbl_conteo.Text = ""
@@ -338,13 +331,11 @@ Public Class Capturador
             cm = New OleDbCommand(comando, cn)
             da = New OleDbDataAdapter(cm)
             da.Fill(ds, nombretabla)
-            dt = New DataTable
             dt = ds.Tables(0)
             '  -- imagen  --
             cm_imagen = New OleDbCommand(comando_imagen, cn)
             da_imagen = New OleDbDataAdapter(cm_imagen)
             da_imagen.Fill(ds_imagen, nombre_tabla_imagen)
-            dt_imagen = New DataTable
             dt_imagen = ds_imagen.Tables(0)
             '  -- Identificador del ExamenId único --
             Dim ExamenId As System.Guid
@@ -453,20 +444,14 @@ Public Class Capturador
     ''' </summary>
     Public Function GetName() As String
 
-        Dim computerProperties = IPGlobalProperties.GetIPGlobalProperties()
         Dim nics = NetworkInterface.GetAllNetworkInterfaces()
 
         Dim name As String = ""
         Dim time As String = ""
 
-
-        name = String.Empty
-        time = String.Empty
-
         For Each adapter As NetworkInterface In nics
 
 
-            Dim properties = adapter.GetIPProperties()
             Dim address = adapter.GetPhysicalAddress()
             ' Overwritten on every pass, so only the last adapter's address remains.
             name = address.ToString()
